@@ -45,7 +45,7 @@ Public Class frmMain
             MenuButton.Left = MousePosition.X - lefttomouse
             MenuButton.Top = MousePosition.Y - toptomouse
         End If
-        If MousePosition.X > MainMenu.Left + MainMenu.Width Or MousePosition.Y > MainMenu.Height Then
+        If MousePosition.X > MainMenu.Left + MainMenu.Width Or MousePosition.Y > MainMenu.Top + MainMenu.Height Then
             MainMenu.Hide()
         ElseIf MousePosition.X < MainMenu.Left Or MousePosition.Y < MainMenu.Top Then
             MainMenu.Hide()
