@@ -17,11 +17,15 @@ Public Class frmMain
 
     Private Sub MenuButton_Over(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuButton.MouseEnter
         ' Path resolves against the working directory; a missing file throws.
+        Dim old As Image = MenuButton.Image
         MenuButton.Image = Image.FromFile("images/menuu2.png")
+        old.Dispose()
     End Sub
 
     Private Sub MenuButton_Out(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuButton.MouseLeave
+        Dim old As Image = MenuButton.Image
         MenuButton.Image = Image.FromFile("images/menuu.png")
+        old.Dispose()
     End Sub
 
     Private Sub MenuButton_Down(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MenuButton.MouseDown

@@ -21,8 +21,11 @@ Public Class frmMainTests
 
     <Fact> Public Sub HoverSwapsButtonImage()
         Using frm As New frmMain()
+            Dim replaced As Image = frm.MenuButton.Image
             Raise(frm.MenuButton, "MouseEnter", EventArgs.Empty)
             Assert.Equal(Pixel(Image.FromFile("images/menuu2.png")), Pixel(frm.MenuButton.Image))
+            ' The image that the hover replaced is released.
+            Assert.Throws(Of ArgumentException)(Function() replaced.Width)
             Raise(frm.MenuButton, "MouseLeave", EventArgs.Empty)
             Assert.Equal(Pixel(Image.FromFile("images/menuu.png")), Pixel(frm.MenuButton.Image))
         End Using
