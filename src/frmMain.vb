@@ -49,9 +49,11 @@ Public Class frmMain
             MenuButton.Left = MousePosition.X - lefttomouse
             MenuButton.Top = MousePosition.Y - toptomouse
         End If
-        If MousePosition.X > MainMenu.Left + MainMenu.Width Or MousePosition.Y > MainMenu.Top + MainMenu.Height Then
+        ' The menu's bounds are on the form, so the pointer is taken on the form too.
+        Dim pointer As Point = PointToClient(MousePosition)
+        If pointer.X > MainMenu.Left + MainMenu.Width Or pointer.Y > MainMenu.Top + MainMenu.Height Then
             MainMenu.Hide()
-        ElseIf MousePosition.X < MainMenu.Left Or MousePosition.Y < MainMenu.Top Then
+        ElseIf pointer.X < MainMenu.Left Or pointer.Y < MainMenu.Top Then
             MainMenu.Hide()
         End If
     End Sub

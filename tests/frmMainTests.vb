@@ -63,7 +63,9 @@ Public Class frmMainTests
 
     <Fact> Public Sub MoveHidesMenuOnlyBeyondIt()
         Using frm As frmMain = ShownWithMenuClicked()
-            Dim menu As Rectangle = frm.MainMenu.Bounds
+            ' Away from the screen's origin, the pointer's screen position differs from its place on the form.
+            frm.Location = New Point(40, 30)
+            Dim menu As Rectangle = frm.RectangleToScreen(frm.MainMenu.Bounds)
             ' Inside the menu's rows but lower than its height: stays open.
             Cursor.Position = New Point(menu.Left + 5, menu.Bottom - 5)
             Raise(frm.MenuButton, "MouseMove", Press)
