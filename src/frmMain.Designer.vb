@@ -81,8 +81,7 @@
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.None
         Me.Name = "frmMain"
         Me.Text = "Desktop"
-        Me.TransparencyKey = System.Drawing.Color.FromArgb(CType(CType(128, Byte), Integer),
-                                                           CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+        Me.TransparencyKey = System.Drawing.Color.FromArgb(128, 255, 255)
         Me.MainMenu.ResumeLayout(False)
         Me.ResumeLayout(False)
 
