@@ -15,7 +15,7 @@
     Private components As System.ComponentModel.IContainer
 
     Friend WithEvents LogOff As System.Windows.Forms.Label
-    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Programs As System.Windows.Forms.Label
     Friend WithEvents MainMenu As System.Windows.Forms.Panel
     Friend WithEvents MenuButton As System.Windows.Forms.Label
 
@@ -27,7 +27,7 @@
         Me.MenuButton = New System.Windows.Forms.Label
         Me.MainMenu = New System.Windows.Forms.Panel
         Me.LogOff = New System.Windows.Forms.Label
-        Me.Label1 = New System.Windows.Forms.Label
+        Me.Programs = New System.Windows.Forms.Label
         Me.MainMenu.SuspendLayout()
         Me.SuspendLayout()
         '
@@ -45,7 +45,7 @@
         '
         Me.MainMenu.BackColor = System.Drawing.Color.DimGray
         Me.MainMenu.Controls.Add(Me.LogOff)
-        Me.MainMenu.Controls.Add(Me.Label1)
+        Me.MainMenu.Controls.Add(Me.Programs)
         Me.MainMenu.Location = New System.Drawing.Point(80, 56)
         Me.MainMenu.Name = "MainMenu"
         Me.MainMenu.Size = New System.Drawing.Size(104, 104)
@@ -62,14 +62,14 @@
         Me.LogOff.Text = "Log Off"
         Me.LogOff.TextAlign = System.Drawing.ContentAlignment.BottomCenter
         '
-        'Label1
+        'Programs
         '
-        Me.Label1.BackColor = System.Drawing.Color.Transparent
-        Me.Label1.Location = New System.Drawing.Point(0, 0)
-        Me.Label1.Name = "Label1"
-        Me.Label1.TabIndex = 0
-        Me.Label1.Text = "Programs"
-        Me.Label1.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.Programs.BackColor = System.Drawing.Color.Transparent
+        Me.Programs.Location = New System.Drawing.Point(0, 0)
+        Me.Programs.Name = "Programs"
+        Me.Programs.TabIndex = 0
+        Me.Programs.Text = "Programs"
+        Me.Programs.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
         'frmMain
         '
